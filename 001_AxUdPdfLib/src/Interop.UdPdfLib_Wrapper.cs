@@ -941,7 +941,7 @@ namespace AxUdPdfLib
                 // multicaster then forwards control events to the RaiseOn methods below. If this
                 // throws, the error is only logged, cookie stays null, and none of the On events
                 // are ever raised.
-                this.cookie = new System.Windows.Forms.AxHost.ConnectionPointCookie(this.ocx, this.eventMulticaster, typeof(UdPdfLib._IUdPdfEvents));
+                this.cookie = new AxHost.ConnectionPointCookie(this.ocx, this.eventMulticaster, typeof(UdPdfLib._IUdPdfEvents));
             }
             catch (System.Exception ex)
             {
