@@ -23,7 +23,7 @@ namespace UdPdfLib
     public class UdPdf : UserControl, IUdPdfCtl, AxUdPdfLib.IEventSource
     {
         /// <summary>GetErrorCode's values, also carried by OnError.</summary>
-        public const short ErrorFile = 1, ErrorNotPdf = 2, ErrorPassword = 3, ErrorDownload = 4, ErrorPrint = 5;
+        public const short ErrorFile = 1, ErrorNotPdf = 2, ErrorPassword = 3, ErrorDownload = 4, ErrorPrint = 5, ErrorEncrypt = 6;
 
         private const float ZoomStep = 1.25f;
 
@@ -423,9 +423,20 @@ namespace UdPdfLib
             return this.zoom;
         }
 
+        /// <summary>
+        /// Runs a UdPdfTools command line through the tool's own code. Its output goes to the
+        /// console; a command that fails sets the error code.
+        /// </summary>
         public void EncryptExecute(string encCmd)
         {
-            throw new NotImplementedException();
+            if (UdPdfTools.Program.Run(UdPdfTools.Program.SplitCommandLine(encCmd), Console.Out) == 0)
+            {
+                this.errorCode = 0;
+            }
+            else
+            {
+                this.Error(ErrorEncrypt);
+            }
         }
 
         public void Close()
