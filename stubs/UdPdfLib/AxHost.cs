@@ -15,10 +15,7 @@ namespace AxUdPdfLib
     {
         public ClsidAttribute(string clsid)
         {
-            this.Value = clsid;
         }
-
-        public string Value { get; private set; }
     }
 
     /// <summary>

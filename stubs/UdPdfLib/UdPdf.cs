@@ -23,7 +23,7 @@ namespace UdPdfLib
     public class UdPdf : UserControl, IUdPdfCtl, AxUdPdfLib.IEventSource
     {
         /// <summary>GetErrorCode's values, also carried by OnError.</summary>
-        public const short ErrorFile = 1, ErrorNotPdf = 2, ErrorPassword = 3, ErrorDownload = 4, ErrorPrint = 5, ErrorEncrypt = 6;
+        private const short ErrorFile = 1, ErrorNotPdf = 2, ErrorPassword = 3, ErrorDownload = 4, ErrorPrint = 5, ErrorEncrypt = 6;
 
         private const float ZoomStep = 1.25f;
 
