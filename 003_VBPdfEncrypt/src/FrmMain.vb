@@ -15,7 +15,7 @@ Public Class FrmMain
     End Sub
 
     Private Sub btnEncrypt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEncrypt.Click
-        If (Me.textBox1.Text.Length = 0) And (Me.textBox2.Text.Length = 0) Then
+        If (Me.textBox1.Text.Length = 0) Or (Me.textBox2.Text.Length = 0) Then
             Exit Sub
         End If
 
@@ -31,16 +31,17 @@ Public Class FrmMain
         p.StartInfo.RedirectStandardOutput = True
         p.StartInfo.CreateNoWindow = True
         p.Start()
+        Dim udter As String = p.StandardOutput.ReadToEnd()
         p.WaitForExit()
 
         Dim seperatelines = vbLf & vbCr
-        Dim udter As String = p.StandardOutput.ReadToEnd()
         ' Exit code 0 counts as success. The tool's output is shown in both cases.
         If p.ExitCode = 0 Then
             MessageBox.Show("加密成功:" + seperatelines + udter, "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
             MessageBox.Show("加密失败，错误码：" & p.ExitCode & seperatelines & udter, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
+        p.Dispose()
     End Sub
 
     Private Sub btnConfigEncrypt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConfigEncrypt.Click
@@ -54,10 +55,11 @@ Public Class FrmMain
         p.StartInfo.RedirectStandardOutput = True
         p.StartInfo.CreateNoWindow = True
         p.Start()
+        Dim udter As String = p.StandardOutput.ReadToEnd()
         p.WaitForExit()
 
-        Dim udter As String = p.StandardOutput.ReadToEnd()
         Me.textBox4.Text = udter
+        p.Dispose()
     End Sub
 
     Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click

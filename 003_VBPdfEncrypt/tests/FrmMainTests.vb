@@ -58,6 +58,10 @@ Public Class FrmMainTests
             Dim encrypted As Byte() = Convert.FromBase64String(Box(form, "textBox4").Text.Trim())
             ' An AES block of IV, then the text's blocks.
             Assert.True(encrypted.Length >= 48 AndAlso encrypted.Length Mod 16 = 0)
+            ' A long text gives more output than a pipe holds; the box still fills.
+            Box(form, "textBox3").Text = "Watermark=" & New String("密"c, 30000)
+            CType(Member(form, "btnConfigEncrypt"), Button).PerformClick()
+            Assert.True(Convert.FromBase64String(Box(form, "textBox4").Text.Trim()).Length > 90000)
         End Using
     End Sub
 

@@ -29,9 +29,10 @@ Module Program
         info.RedirectStandardOutput = True
         info.RedirectStandardError = True
         Using child As Process = Process.Start(info)
-            Dim output As String = child.StandardOutput.ReadToEnd() & child.StandardError.ReadToEnd()
+            Dim output = child.StandardOutput.ReadToEndAsync(), errors = child.StandardError.ReadToEndAsync()
+            If Not child.WaitForExit(60000) Then child.Kill()
             child.WaitForExit()
-            Xunit.Assert.True(child.ExitCode = 0, output)
+            Xunit.Assert.True(child.ExitCode = 0, "Exit code " & child.ExitCode & ": " & output.Result & errors.Result)
         End Using
         Return True
     End Function
