@@ -24,9 +24,9 @@ Partial Class FrmMain
     Private Sub InitializeComponent()
         Me.groupBox1 = New System.Windows.Forms.GroupBox
         Me.label5 = New System.Windows.Forms.Label
-        Me.textBox4 = New System.Windows.Forms.TextBox
+        Me.tbxEncryptedConfig = New System.Windows.Forms.TextBox
         Me.label3 = New System.Windows.Forms.Label
-        Me.textBox3 = New System.Windows.Forms.TextBox
+        Me.tbxConfig = New System.Windows.Forms.TextBox
         Me.label4 = New System.Windows.Forms.Label
         Me.folderBrowserDialog1 = New System.Windows.Forms.FolderBrowserDialog
         Me.tbxPassword = New System.Windows.Forms.TextBox
@@ -35,11 +35,11 @@ Partial Class FrmMain
         Me.btnEncrypt = New System.Windows.Forms.Button
         Me.label2 = New System.Windows.Forms.Label
         Me.btnSelect = New System.Windows.Forms.Button
-        Me.textBox2 = New System.Windows.Forms.TextBox
+        Me.tbxOutputFolder = New System.Windows.Forms.TextBox
         Me.label1 = New System.Windows.Forms.Label
         Me.openFileDialog1 = New System.Windows.Forms.OpenFileDialog
         Me.btnBrowser = New System.Windows.Forms.Button
-        Me.textBox1 = New System.Windows.Forms.TextBox
+        Me.tbxPdfFile = New System.Windows.Forms.TextBox
         Me.SuspendLayout()
         '
         'groupBox1
@@ -59,14 +59,14 @@ Partial Class FrmMain
         Me.label5.TabIndex = 30
         Me.label5.Text = "加密密码："
         '
-        'textBox4
+        'tbxEncryptedConfig
         '
-        Me.textBox4.Location = New System.Drawing.Point(57, 319)
-        Me.textBox4.Multiline = True
-        Me.textBox4.Name = "textBox4"
-        Me.textBox4.ScrollBars = System.Windows.Forms.ScrollBars.Both
-        Me.textBox4.Size = New System.Drawing.Size(389, 53)
-        Me.textBox4.TabIndex = 26
+        Me.tbxEncryptedConfig.Location = New System.Drawing.Point(57, 319)
+        Me.tbxEncryptedConfig.Multiline = True
+        Me.tbxEncryptedConfig.Name = "tbxEncryptedConfig"
+        Me.tbxEncryptedConfig.ScrollBars = System.Windows.Forms.ScrollBars.Both
+        Me.tbxEncryptedConfig.Size = New System.Drawing.Size(389, 53)
+        Me.tbxEncryptedConfig.TabIndex = 26
         '
         'label3
         '
@@ -77,14 +77,14 @@ Partial Class FrmMain
         Me.label3.TabIndex = 25
         Me.label3.Text = "配置字符串加密（不同参数间用""&&""分隔，参数和值用""=""分隔)："
         '
-        'textBox3
+        'tbxConfig
         '
-        Me.textBox3.Location = New System.Drawing.Point(57, 237)
-        Me.textBox3.Multiline = True
-        Me.textBox3.Name = "textBox3"
-        Me.textBox3.ScrollBars = System.Windows.Forms.ScrollBars.Both
-        Me.textBox3.Size = New System.Drawing.Size(389, 53)
-        Me.textBox3.TabIndex = 24
+        Me.tbxConfig.Location = New System.Drawing.Point(57, 237)
+        Me.tbxConfig.Multiline = True
+        Me.tbxConfig.Name = "tbxConfig"
+        Me.tbxConfig.ScrollBars = System.Windows.Forms.ScrollBars.Both
+        Me.tbxConfig.Size = New System.Drawing.Size(389, 53)
+        Me.tbxConfig.TabIndex = 24
         '
         'label4
         '
@@ -147,13 +147,13 @@ Partial Class FrmMain
         Me.btnSelect.Text = "浏览(&S)..."
         Me.btnSelect.UseVisualStyleBackColor = True
         '
-        'textBox2
+        'tbxOutputFolder
         '
-        Me.textBox2.Location = New System.Drawing.Point(57, 97)
-        Me.textBox2.Name = "textBox2"
-        Me.textBox2.ReadOnly = True
-        Me.textBox2.Size = New System.Drawing.Size(306, 21)
-        Me.textBox2.TabIndex = 19
+        Me.tbxOutputFolder.Location = New System.Drawing.Point(57, 97)
+        Me.tbxOutputFolder.Name = "tbxOutputFolder"
+        Me.tbxOutputFolder.ReadOnly = True
+        Me.tbxOutputFolder.Size = New System.Drawing.Size(306, 21)
+        Me.tbxOutputFolder.TabIndex = 19
         '
         'label1
         '
@@ -177,13 +177,13 @@ Partial Class FrmMain
         Me.btnBrowser.Text = "浏览(&B)..."
         Me.btnBrowser.UseVisualStyleBackColor = True
         '
-        'textBox1
+        'tbxPdfFile
         '
-        Me.textBox1.Location = New System.Drawing.Point(57, 45)
-        Me.textBox1.Name = "textBox1"
-        Me.textBox1.ReadOnly = True
-        Me.textBox1.Size = New System.Drawing.Size(306, 21)
-        Me.textBox1.TabIndex = 16
+        Me.tbxPdfFile.Location = New System.Drawing.Point(57, 45)
+        Me.tbxPdfFile.Name = "tbxPdfFile"
+        Me.tbxPdfFile.ReadOnly = True
+        Me.tbxPdfFile.Size = New System.Drawing.Size(306, 21)
+        Me.tbxPdfFile.TabIndex = 16
         '
         'FrmMain
         '
@@ -192,9 +192,9 @@ Partial Class FrmMain
         Me.ClientSize = New System.Drawing.Size(502, 441)
         Me.Controls.Add(Me.groupBox1)
         Me.Controls.Add(Me.label5)
-        Me.Controls.Add(Me.textBox4)
+        Me.Controls.Add(Me.tbxEncryptedConfig)
         Me.Controls.Add(Me.label3)
-        Me.Controls.Add(Me.textBox3)
+        Me.Controls.Add(Me.tbxConfig)
         Me.Controls.Add(Me.label4)
         Me.Controls.Add(Me.tbxPassword)
         Me.Controls.Add(Me.btnConfigEncrypt)
@@ -202,10 +202,10 @@ Partial Class FrmMain
         Me.Controls.Add(Me.btnEncrypt)
         Me.Controls.Add(Me.label2)
         Me.Controls.Add(Me.btnSelect)
-        Me.Controls.Add(Me.textBox2)
+        Me.Controls.Add(Me.tbxOutputFolder)
         Me.Controls.Add(Me.label1)
         Me.Controls.Add(Me.btnBrowser)
-        Me.Controls.Add(Me.textBox1)
+        Me.Controls.Add(Me.tbxPdfFile)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
         Me.Name = "FrmMain"
@@ -217,9 +217,9 @@ Partial Class FrmMain
     End Sub
     Private WithEvents groupBox1 As System.Windows.Forms.GroupBox
     Private WithEvents label5 As System.Windows.Forms.Label
-    Private WithEvents textBox4 As System.Windows.Forms.TextBox
+    Private WithEvents tbxEncryptedConfig As System.Windows.Forms.TextBox
     Private WithEvents label3 As System.Windows.Forms.Label
-    Private WithEvents textBox3 As System.Windows.Forms.TextBox
+    Private WithEvents tbxConfig As System.Windows.Forms.TextBox
     Private WithEvents label4 As System.Windows.Forms.Label
     Private WithEvents folderBrowserDialog1 As System.Windows.Forms.FolderBrowserDialog
     Private WithEvents tbxPassword As System.Windows.Forms.TextBox
@@ -228,10 +228,10 @@ Partial Class FrmMain
     Private WithEvents btnEncrypt As System.Windows.Forms.Button
     Private WithEvents label2 As System.Windows.Forms.Label
     Private WithEvents btnSelect As System.Windows.Forms.Button
-    Private WithEvents textBox2 As System.Windows.Forms.TextBox
+    Private WithEvents tbxOutputFolder As System.Windows.Forms.TextBox
     Private WithEvents label1 As System.Windows.Forms.Label
     Private WithEvents openFileDialog1 As System.Windows.Forms.OpenFileDialog
     Private WithEvents btnBrowser As System.Windows.Forms.Button
-    Private WithEvents textBox1 As System.Windows.Forms.TextBox
+    Private WithEvents tbxPdfFile As System.Windows.Forms.TextBox
 
 End Class

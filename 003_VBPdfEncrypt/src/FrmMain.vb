@@ -1,64 +1,64 @@
 Public Class FrmMain
     Private Sub btnBrowser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowser.Click
         If (Me.openFileDialog1.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK) Then
-            Me.textBox1.Text = openFileDialog1.FileName
+            Me.tbxPdfFile.Text = openFileDialog1.FileName
             ' The output folder defaults to the source file's folder.
-            Me.textBox2.Text = IO.Path.GetDirectoryName(Me.textBox1.Text)
+            Me.tbxOutputFolder.Text = IO.Path.GetDirectoryName(Me.tbxPdfFile.Text)
         End If
     End Sub
 
     Private Sub btnSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelect.Click
-        folderBrowserDialog1.SelectedPath = Me.textBox2.Text
+        folderBrowserDialog1.SelectedPath = Me.tbxOutputFolder.Text
         If (Me.folderBrowserDialog1.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK) Then
-            Me.textBox2.Text = Me.folderBrowserDialog1.SelectedPath
+            Me.tbxOutputFolder.Text = Me.folderBrowserDialog1.SelectedPath
         End If
     End Sub
 
     Private Sub btnEncrypt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEncrypt.Click
-        If (Me.textBox1.Text.Length = 0) Or (Me.textBox2.Text.Length = 0) Then
+        If (Me.tbxPdfFile.Text.Length = 0) Or (Me.tbxOutputFolder.Text.Length = 0) Then
             Exit Sub
         End If
 
         ' The tool is found from the executable's folder, not the working directory.
-        Dim udt As String = IO.Path.Combine(Application.StartupPath, "tools\UdPdfTools.exe")
-        Dim udt_args As String = String.Format("-input {0} -output {1} -password {2}", QuoteArgument(Me.textBox1.Text), QuoteArgument(Me.textBox2.Text), QuoteArgument(tbxPassword.Text))
+        Dim toolPath As String = IO.Path.Combine(Application.StartupPath, "tools\UdPdfTools.exe")
+        Dim toolArgs As String = String.Format("-input {0} -output {1} -password {2}", QuoteArgument(Me.tbxPdfFile.Text), QuoteArgument(Me.tbxOutputFolder.Text), QuoteArgument(tbxPassword.Text))
 
         Dim p As New Process()
-        p.StartInfo.FileName = udt
-        p.StartInfo.Arguments = udt_args
+        p.StartInfo.FileName = toolPath
+        p.StartInfo.Arguments = toolArgs
         ' Shell execute must be off for standard output to be redirected.
         p.StartInfo.UseShellExecute = False
         p.StartInfo.RedirectStandardOutput = True
         p.StartInfo.CreateNoWindow = True
         p.Start()
-        Dim udter As String = p.StandardOutput.ReadToEnd()
+        Dim toolOutput As String = p.StandardOutput.ReadToEnd()
         p.WaitForExit()
 
-        Dim seperatelines = vbLf & vbCr
+        Dim lineBreak = vbLf & vbCr
         ' Exit code 0 counts as success. The tool's output is shown in both cases.
         If p.ExitCode = 0 Then
-            MessageBox.Show("加密成功:" + seperatelines + udter, "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show("加密成功:" + lineBreak + toolOutput, "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
-            MessageBox.Show("加密失败，错误码：" & p.ExitCode & seperatelines & udter, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("加密失败，错误码：" & p.ExitCode & lineBreak & toolOutput, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
         p.Dispose()
     End Sub
 
     Private Sub btnConfigEncrypt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConfigEncrypt.Click
-        Dim udt As String = IO.Path.Combine(Application.StartupPath, "tools\UdPdfTools.exe")
-        Dim udt_args As String = String.Format("-encrypt {0}", QuoteArgument(Me.textBox3.Text))
+        Dim toolPath As String = IO.Path.Combine(Application.StartupPath, "tools\UdPdfTools.exe")
+        Dim toolArgs As String = String.Format("-encrypt {0}", QuoteArgument(Me.tbxConfig.Text))
 
         Dim p As New Process()
-        p.StartInfo.FileName = udt
-        p.StartInfo.Arguments = udt_args
+        p.StartInfo.FileName = toolPath
+        p.StartInfo.Arguments = toolArgs
         p.StartInfo.UseShellExecute = False
         p.StartInfo.RedirectStandardOutput = True
         p.StartInfo.CreateNoWindow = True
         p.Start()
-        Dim udter As String = p.StandardOutput.ReadToEnd()
+        Dim toolOutput As String = p.StandardOutput.ReadToEnd()
         p.WaitForExit()
 
-        Me.textBox4.Text = udter
+        Me.tbxEncryptedConfig.Text = toolOutput
         p.Dispose()
     End Sub
 

@@ -16,8 +16,8 @@ Public Class FrmMainTests
         Using form As Form = Start.MainForm(GetType(FrmMain).Assembly)
             Dim pdf As String = SamplePdf()
             Browse(form, pdf)
-            Assert.Equal(pdf, Box(form, "textBox1").Text)
-            Assert.Equal(IO.Path.GetDirectoryName(pdf), Box(form, "textBox2").Text)
+            Assert.Equal(pdf, Box(form, "tbxPdfFile").Text)
+            Assert.Equal(IO.Path.GetDirectoryName(pdf), Box(form, "tbxOutputFolder").Text)
         End Using
     End Sub
 
@@ -31,7 +31,7 @@ Public Class FrmMainTests
             Box(form, "tbxPassword").Text = password
             Dim shown As String() = Click(form, "btnEncrypt")
             Assert.Equal("Success", shown(0))
-            Dim written As String = IO.Path.Combine(Box(form, "textBox2").Text, "sample file.encrypted.pdf")
+            Dim written As String = IO.Path.Combine(Box(form, "tbxOutputFolder").Text, "sample file.encrypted.pdf")
             Assert.Contains(written, shown(1))
             Assert.Throws(Of PdfReaderException)(Function() PdfReader.Open(written, PdfDocumentOpenMode.Import))
             Assert.Equal(2, PdfReader.Open(written, password, PdfDocumentOpenMode.Import).PageCount)
@@ -53,15 +53,15 @@ Public Class FrmMainTests
     Public Sub ConfigEncryptFillsTheLowerBox()
         If Program.RanInProgramFolder(NameOf(ConfigEncryptFillsTheLowerBox)) Then Return
         Using form As Form = Start.MainForm(GetType(FrmMain).Assembly)
-            Box(form, "textBox3").Text = "EnableCopy=true&EnablePrint=false"
+            Box(form, "tbxConfig").Text = "EnableCopy=true&EnablePrint=false"
             CType(Member(form, "btnConfigEncrypt"), Button).PerformClick()
-            Dim encrypted As Byte() = Convert.FromBase64String(Box(form, "textBox4").Text.Trim())
+            Dim encrypted As Byte() = Convert.FromBase64String(Box(form, "tbxEncryptedConfig").Text.Trim())
             ' An AES block of IV, then the text's blocks.
             Assert.True(encrypted.Length >= 48 AndAlso encrypted.Length Mod 16 = 0)
             ' A long text gives more output than a pipe holds; the box still fills.
-            Box(form, "textBox3").Text = "Watermark=" & New String("密"c, 30000)
+            Box(form, "tbxConfig").Text = "Watermark=" & New String("密"c, 30000)
             CType(Member(form, "btnConfigEncrypt"), Button).PerformClick()
-            Assert.True(Convert.FromBase64String(Box(form, "textBox4").Text.Trim()).Length > 90000)
+            Assert.True(Convert.FromBase64String(Box(form, "tbxEncryptedConfig").Text.Trim()).Length > 90000)
         End Using
     End Sub
 
