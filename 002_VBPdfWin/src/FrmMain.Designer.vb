@@ -57,7 +57,7 @@ Partial Class FrmMain
         Me.mnuBookmark = New System.Windows.Forms.ToolStripMenuItem
         Me.toolStripMenuItem2 = New System.Windows.Forms.ToolStripSeparator
         Me.mnuFullScreen = New System.Windows.Forms.ToolStripMenuItem
-        Me.toolStripMenuItem8 = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuSecurity = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuAllowCopy = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuAllowPrint = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuAllowCapture = New System.Windows.Forms.ToolStripMenuItem
@@ -74,7 +74,7 @@ Partial Class FrmMain
         '
         'menuStrip1
         '
-        Me.menuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFile, Me.mnuView, Me.toolStripMenuItem8, Me.mnuHelp})
+        Me.menuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFile, Me.mnuView, Me.mnuSecurity, Me.mnuHelp})
         Me.menuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.menuStrip1.Name = "menuStrip1"
         Me.menuStrip1.Size = New System.Drawing.Size(779, 25)
@@ -243,12 +243,12 @@ Partial Class FrmMain
         Me.mnuFullScreen.Size = New System.Drawing.Size(155, 22)
         Me.mnuFullScreen.Text = "全屏显示"
         '
-        'toolStripMenuItem8
+        'mnuSecurity
         '
-        Me.toolStripMenuItem8.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuAllowCopy, Me.mnuAllowPrint, Me.mnuAllowCapture, Me.ToolStripMenuItem6, Me.mnuWaterMark})
-        Me.toolStripMenuItem8.Name = "toolStripMenuItem8"
-        Me.toolStripMenuItem8.Size = New System.Drawing.Size(59, 21)
-        Me.toolStripMenuItem8.Text = "安全(&S)"
+        Me.mnuSecurity.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuAllowCopy, Me.mnuAllowPrint, Me.mnuAllowCapture, Me.ToolStripMenuItem6, Me.mnuWaterMark})
+        Me.mnuSecurity.Name = "mnuSecurity"
+        Me.mnuSecurity.Size = New System.Drawing.Size(59, 21)
+        Me.mnuSecurity.Text = "安全(&S)"
         '
         'mnuAllowCopy
         '
@@ -364,7 +364,7 @@ Partial Class FrmMain
     Private WithEvents mnuBookmark As System.Windows.Forms.ToolStripMenuItem
     Private WithEvents toolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
     Private WithEvents mnuFullScreen As System.Windows.Forms.ToolStripMenuItem
-    Private WithEvents toolStripMenuItem8 As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents mnuSecurity As System.Windows.Forms.ToolStripMenuItem
     Private WithEvents mnuAllowCopy As System.Windows.Forms.ToolStripMenuItem
     Private WithEvents mnuAllowPrint As System.Windows.Forms.ToolStripMenuItem
     Private WithEvents mnuAllowCapture As System.Windows.Forms.ToolStripMenuItem

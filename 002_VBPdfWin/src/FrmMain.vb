@@ -25,10 +25,10 @@ Public Class FrmMain
     ''' disk is needed.
     ''' </summary>
     Private Sub mnuOpenResource_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuOpenResource.Click
-        Dim name As String = Me.[GetType]().Assembly.GetName().Name
+        Dim name As String = Me.GetType().Assembly.GetName().Name
         ' The resource name is the assembly name plus ".PDFSample.pdf". It must match the embedded
         ' file's manifest name, or no stream is returned.
-        Dim stream As Stream = Me.[GetType]().Assembly.GetManifestResourceStream(name & ".PDFSample.pdf")
+        Dim stream As Stream = Me.GetType().Assembly.GetManifestResourceStream(name & ".PDFSample.pdf")
         Dim data As Byte() = New Byte(CInt(stream.Length) - 1) {}
         stream.Read(data, 0, data.Length)
         stream.Close()
@@ -154,8 +154,8 @@ Public Class FrmMain
     End Sub
 
     Private Sub mnuAbout_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuAbout.Click
-        Dim help_info As String = ControlChars.Lf + ControlChars.Cr
-        MessageBox.Show("PelbeDex PDF Control Sample for Windows" + help_info + help_info + "(C)2013 示例软件有限公司", "关于", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Dim lineBreak As String = ControlChars.Lf + ControlChars.Cr
+        MessageBox.Show("PelbeDex PDF Control Sample for Windows" + lineBreak + lineBreak + "(C)2013 示例软件有限公司", "关于", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
     Private Sub mnuWebSite_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuWebSite.Click
