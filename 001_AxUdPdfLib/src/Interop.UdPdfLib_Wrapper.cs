@@ -498,8 +498,7 @@ namespace AxUdPdfLib
             {
                 throw new AxHost.InvalidActiveXStateException("GetVersion", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string ret = this.ocx.GetVersion();
-            return ret;
+            return this.ocx.GetVersion();
         }
         
         public virtual string Hash(object inVal)
@@ -508,8 +507,7 @@ namespace AxUdPdfLib
             {
                 throw new AxHost.InvalidActiveXStateException("Hash", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string ret = this.ocx.Hash(inVal);
-            return ret;
+            return this.ocx.Hash(inVal);
         }
         
         public virtual void ScrollTo(int dx, int dy)
@@ -583,8 +581,7 @@ namespace AxUdPdfLib
             System.Reflection.MethodInfo methodInfo = targetType.GetMethod("AddWaterText");
             // Invoke returns object, so the control's int result is unboxed here. A null or
             // non-int return would throw an invalid cast.
-            int returnValue = ((int)(methodInfo.Invoke(this.ocx, paramsArray)));
-            return returnValue;
+            return ((int)(methodInfo.Invoke(this.ocx, paramsArray)));
         }
         
         /// <summary>
@@ -599,8 +596,7 @@ namespace AxUdPdfLib
             }
             // The returned int is whatever the control reports for the added text. RemoveWaterMark
             // takes an index, so callers can keep this value to remove the text later.
-            int ret = this.ocx.AddWaterText(text, x, y, transparent, rotate, repeatX, repeatY);
-            return ret;
+            return this.ocx.AddWaterText(text, x, y, transparent, rotate, repeatX, repeatY);
         }
         
         public virtual int RemoveWaterMark(int index)
@@ -609,8 +605,7 @@ namespace AxUdPdfLib
             {
                 throw new AxHost.InvalidActiveXStateException("RemoveWaterMark", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            int ret = this.ocx.RemoveWaterMark(index);
-            return ret;
+            return this.ocx.RemoveWaterMark(index);
         }
         
         public virtual void Zoom(float zoom)
@@ -884,8 +879,7 @@ namespace AxUdPdfLib
             {
                 throw new AxHost.InvalidActiveXStateException("GetErrorCode", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            short ret = this.ocx.GetErrorCode();
-            return ret;
+            return this.ocx.GetErrorCode();
         }
         
         public virtual int GetFileSize()
@@ -894,8 +888,7 @@ namespace AxUdPdfLib
             {
                 throw new AxHost.InvalidActiveXStateException("GetFileSize", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            int ret = this.ocx.GetFileSize();
-            return ret;
+            return this.ocx.GetFileSize();
         }
         
         public virtual float GetZoom()
@@ -904,10 +897,7 @@ namespace AxUdPdfLib
             {
                 throw new AxHost.InvalidActiveXStateException("GetZoom", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            // The cast keeps the return type float regardless of how the interface declares
-            // GetZoom.
-            float ret = ((float)(this.ocx.GetZoom()));
-            return ret;
+            return this.ocx.GetZoom();
         }
         
         public virtual void EncryptExecute(string encCmd)
